@@ -10,12 +10,12 @@ Module Module1
         Dim args() As String = My.Application.CommandLineArgs.ToArray
         Dim namech As Boolean = False
         If args.Length = 1 Then
-            ' The argument is split at its last backslash. For "C:\Games\Run\game.exe", gamepath
-            ' becomes "C:\Games\Run" and gamename becomes "game.exe", extension included. An
-            ' argument with no backslash makes LastIndexOf return -1, and Substring(0, -1) throws
-            ' ArgumentOutOfRangeException.
-            Dim gamepath As String = args(0).Substring(0, args(0).LastIndexOf("\"))
-            Dim gamename As String = args(0).Substring(args(0).LastIndexOf("\") + 1)
+            ' The argument is split into its folder and its file name. For "C:\Games\Run\game.exe",
+            ' gamepath becomes "C:\Games\Run" and gamename becomes "game.exe", extension included.
+            ' Either separator of the system works, and the folder of a bare file name is the
+            ' current directory.
+            Dim gamepath As String = Path.GetDirectoryName(Path.GetFullPath(args(0)))
+            Dim gamename As String = Path.GetFileName(args(0))
             ' A True result means a target is selected, so Modify can write to it. On False, the
             ' code falls back to the same search chain used when no argument is given.
             If Trainner.FindGameByPath(gamepath, gamename, True) Then
