@@ -6,6 +6,8 @@
 Public Class TrainnerTests
     Private Shared ReadOnly Here As String = AppDomain.CurrentDomain.BaseDirectory
     Private Shared ReadOnly GameDir As String = Path.Combine(Here, "game")
+    Private Shared ReadOnly GameExe As String = Path.Combine(GameDir, "PlantsVsZombies.exe")
+    Private Shared ReadOnly TrainnerExe As String = Path.Combine(Here, "Trainner.exe")
 
     ''' <summary>Starts a game stand-in and waits until its memory and window are there.</summary>
     Private Shared Function StartGame(exe As String, title As String) As Process
@@ -56,7 +58,7 @@ Public Class TrainnerTests
     <Fact>
     Public Sub PathGiven_StartsTheGameFromItsFolderAndPatchesIt()
         Try
-            RunTrainner(Path.Combine(Here, "Trainner.exe"), Path.Combine(GameDir, "PlantsVsZombies.exe"))
+            RunTrainner(TrainnerExe, GameExe)
             Dim game As Process = Assert.Single(Games())
             Assert.True(File.Exists("/proc/" & game.Id & "/cwd/PlantsVsZombies.exe"))
             AssertPatched(game)
@@ -68,7 +70,7 @@ Public Class TrainnerTests
     <Fact>
     Public Sub NoArgument_StartsTheGameInItsOwnFolderAndPatchesIt()
         Try
-            File.Copy(Path.Combine(Here, "Trainner.exe"), Path.Combine(GameDir, "Trainner.exe"), True)
+            File.Copy(TrainnerExe, Path.Combine(GameDir, "Trainner.exe"), True)
             RunTrainner(Path.Combine(GameDir, "Trainner.exe"))
             AssertPatched(Assert.Single(Games()))
         Finally
@@ -82,7 +84,7 @@ Public Class TrainnerTests
             For Each title As String In {"植物大战僵尸中文版", "Plants vs. Zombies"}
                 ' Named Other.exe, the game is found by its window alone.
                 Using game As Process = StartGame(Path.Combine(Here, "other", "Other.exe"), title)
-                    RunTrainner(Path.Combine(Here, "Trainner.exe"))
+                    RunTrainner(TrainnerExe)
                     AssertPatched(game)
                     KillGames()
                 End Using
@@ -95,8 +97,8 @@ Public Class TrainnerTests
     <Fact>
     Public Sub NoArgument_FindsARunningGameByItsProcessName()
         Try
-            Using game As Process = StartGame(Path.Combine(GameDir, "PlantsVsZombies.exe"), "neither title")
-                RunTrainner(Path.Combine(Here, "Trainner.exe"))
+            Using game As Process = StartGame(GameExe, "neither title")
+                RunTrainner(TrainnerExe)
                 AssertPatched(game)
             End Using
         Finally
@@ -112,7 +114,7 @@ Public Class TrainnerTests
             Assert.False(Trainner.FindGameByMainWindow("Plants vs. Zombies"))
             Assert.False(Trainner.FindGameInProcess("PlantsVsZombies.exe"))
             Assert.Empty(Games())
-            Using game As Process = StartGame(Path.Combine(GameDir, "PlantsVsZombies.exe"), "Plants vs. Zombies")
+            Using game As Process = StartGame(GameExe, "Plants vs. Zombies")
                 Assert.False(Trainner.FindGameByPath(GameDir, "PlantsVsZombies.exe", True))
                 Assert.Single(Games())
             End Using
