@@ -8,7 +8,7 @@ Module Module1
         ' Arguments come from the application's command line. Exactly one argument selects the
         ' path-based branch; zero or several go straight to the search chain.
         Dim args() As String = My.Application.CommandLineArgs.ToArray
-        Dim namech As Boolean = False
+        Dim pathFailed As Boolean = False
         If args.Length = 1 Then
             ' The argument is split into its folder and its file name. For "C:\Games\Run\game.exe",
             ' gamepath becomes "C:\Games\Run" and gamename becomes "game.exe", extension included.
@@ -25,7 +25,7 @@ Module Module1
                 ' Marks that a path was supplied but did not lead to a game. If the search chain
                 ' then also fails, the user gets the final "cannot find" message instead of the
                 ' hint to drag the game onto the program.
-                namech = True
+                pathFailed = True
                 ' Jumps into the Else branch so both routes share one search chain rather than
                 ' duplicating it.
                 GoTo findGame
@@ -39,9 +39,9 @@ findGame:
             If Trainner.FindGameByMainWindow("植物大战僵尸中文版") Then Modify() : GoTo gameTainer
             If Trainner.FindGameByMainWindow("Plants vs. Zombies") Then Modify() : GoTo gameTainer
             If Trainner.FindGameInProcess("PlantsVsZombies.exe") Then Modify() : GoTo gameTainer
-            ' Only reached when every strategy returned False. namech is True only when a
+            ' Only reached when every strategy returned False. pathFailed is True only when a
             ' command-line path was given and failed at the first check.
-            If namech Then
+            If pathFailed Then
                 MessageBox.Show("程序就是无法找到你的游戏", "消息", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             Else
                 MessageBox.Show("程序无法寻找到正在运行的游戏,请尝试将游戏拖入本程序打开", "消息", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
