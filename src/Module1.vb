@@ -1,8 +1,8 @@
 Module Module1
     ''' <summary>
     ''' Picks the target process and patches it. The first strategy that returns True runs Modify
-    ''' and jumps to gameTainer, so later strategies and the failure messages are skipped. Every
-    ''' path ends at gameTainer, so FreeProcess runs whether or not a game was found.
+    ''' and jumps to freeGame, so later strategies and the failure messages are skipped. Every
+    ''' path ends at freeGame, so FreeProcess runs whether or not a game was found.
     ''' </summary>
     Sub Main()
         ' Arguments come from the application's command line. Exactly one argument selects the
@@ -35,10 +35,10 @@ Module Module1
 ' titles, then the process image name. In each single-line If, the statements after Then are
 ' joined by a colon, so Modify and the jump both run only when that find returns True.
 findGame:
-            If Trainner.FindGameByPath(Application.StartupPath, "PlantsVsZombies", True) Then Modify() : GoTo gameTainer
-            If Trainner.FindGameByMainWindow("植物大战僵尸中文版") Then Modify() : GoTo gameTainer
-            If Trainner.FindGameByMainWindow("Plants vs. Zombies") Then Modify() : GoTo gameTainer
-            If Trainner.FindGameInProcess("PlantsVsZombies.exe") Then Modify() : GoTo gameTainer
+            If Trainner.FindGameByPath(Application.StartupPath, "PlantsVsZombies", True) Then Modify() : GoTo freeGame
+            If Trainner.FindGameByMainWindow("植物大战僵尸中文版") Then Modify() : GoTo freeGame
+            If Trainner.FindGameByMainWindow("Plants vs. Zombies") Then Modify() : GoTo freeGame
+            If Trainner.FindGameInProcess("PlantsVsZombies.exe") Then Modify() : GoTo freeGame
             ' Only reached when every strategy returned False. pathFailed is True only when a
             ' command-line path was given and failed at the first check.
             If pathFailed Then
@@ -49,7 +49,7 @@ findGame:
         End If
 ' Shared exit point for success, failure and the path fallback. FreeProcess is called exactly once
 ' on every route through Main.
-gameTainer:
+freeGame:
         Trainner.FreeProcess()
     End Sub
     ''' <summary>
